@@ -100,6 +100,7 @@ Public Class frmLogin
 
     Private Sub frmLogin_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If m_bCloseButton = True Then
+            m_bCloseButton = False                              'Application.Exit가 이 창을 다시 닫을 때 또 부르지 않도록.
             Application.Exit()
         End If
     End Sub
