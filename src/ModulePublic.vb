@@ -3,7 +3,7 @@ Module ModulePublic
     Public g_strNoteGroup As String
 
     Public Function GetConnectionString() As String
-        Return "Server=db.example;DataBase=E_NoteDB;user=noteuser;password=<PASSWORD>"
+        Return My.Settings.ConnectionString
     End Function
 
     Public g_bIsLastDB As Boolean
