@@ -66,9 +66,6 @@ Namespace My
             End Get
         End Property
     End Class
-End Namespace
-
-Namespace My
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
     Friend Module MySettingsProperty
