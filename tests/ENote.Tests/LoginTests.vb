@@ -3,7 +3,7 @@ Imports MySqlConnector
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-'The jobs of ../shared/JOBS.md, driven through frmLogin's own handlers against the MariaDB of the README.
+'The jobs J1-J6, driven through frmLogin's own handlers against the MariaDB of the README.
 Public Class LoginTests
     Implements IDisposable
 
