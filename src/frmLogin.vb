@@ -47,7 +47,7 @@ Public Class frmLogin
         Try
             Dim oDB = New CDB(GetConnectionString())
             Dim dt As DataTable = oDB.GetDataTable("select * from tblUser where noteUser = '" & txtUser.Text.Replace("'", "''") & "'")       'sql 쿼리 작성 특정 아이디에 대한 tbluser에서 정보 가져온다.
-            If txtPwd.Text = Trim(dt.Rows(0)("notePwd")) Then           '테이블의 비밀번호 비교
+            If dt.Rows.Count > 0 AndAlso txtPwd.Text = Trim(dt.Rows(0)("notePwd")) Then           '테이블의 비밀번호 비교
                 g_userName = Trim(txtUser.Text)                         'userName공유 변수에 저장
                 If IsDBNull(dt.Rows(0)("lastDB")) = False Then
                     g_bIsLastDB = True
@@ -62,7 +62,7 @@ Public Class frmLogin
                 m_bCloseButton = True
             End If
         Catch ex As Exception
-            MsgBox("사용자명 또는 패스워드가 틀렸습니다.")
+            MsgBox(ex.Message)                                          'DB 연결이나 쿼리 오류는 그대로 보여준다.
             txtUser.Focus()
             m_bCloseButton = True
         End Try
@@ -76,7 +76,7 @@ Public Class frmLogin
         Try
             Dim oDB = New CDB(GetConnectionString())
             Dim dt As DataTable = oDB.GetDataTable("select * from tblUser where noteUser = '" & txtUser.Text.Replace("'", "''") & "'")       'sql 쿼리 작성 특정 아이디에 대한 tbluser에서 정보 가져온다.
-            If txtPwd.Text = Trim(dt.Rows(0)("notePwd")) Then           '테이블의 비밀번호 비교
+            If dt.Rows.Count > 0 AndAlso txtPwd.Text = Trim(dt.Rows(0)("notePwd")) Then           '테이블의 비밀번호 비교
                 g_userName = Trim(txtUser.Text)                         'userName공유 변수에 저장
                 If IsDBNull(dt.Rows(0)("lastDB")) = False Then
                     g_bIsLastDB = True
@@ -91,7 +91,7 @@ Public Class frmLogin
                 m_bCloseButton = True
             End If
         Catch ex As Exception
-            MsgBox("사용자명 또는 패스워드가 틀렸습니다.")
+            MsgBox(ex.Message)                                          'DB 연결이나 쿼리 오류는 그대로 보여준다.
             txtUser.Focus()
             m_bCloseButton = True
         End Try
