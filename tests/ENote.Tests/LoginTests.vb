@@ -3,7 +3,7 @@ Imports MySqlConnector
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-'The jobs J1-J6, driven through frmLogin's own handlers against the MariaDB of the README.
+'The login window's jobs, driven through frmLogin's own handlers against the MariaDB of the README.
 Public Class LoginTests
     Implements IDisposable
 
@@ -108,7 +108,7 @@ Public Class LoginTests
     End Function
 
     <Fact>
-    Public Sub J1_StartOpensTheLoginWindowAndEnterMovesToThePassword()
+    Public Sub StartOpensTheLoginWindowAndEnterMovesToThePassword()
         Dim start As New Start
         Dim form = Open(start.MainFormCreated())
         Assert.IsType(Of frmLogin)(form)
@@ -125,7 +125,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J2_LoginAreaSetsTheSessionAndClosesTheWindow()
+    Public Sub LoginAreaSetsTheSessionAndClosesTheWindow()
         Dim form = Open()
         Assert.Null(LogIn(form, "kim", "secret"))
         Assert.False(form.Visible)
@@ -142,7 +142,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J2_EnterInThePasswordBoxLogsIn()
+    Public Sub EnterInThePasswordBoxLogsIn()
         Dim form = Open()
         Assert.Null(LogIn(form, "kim", "secret", byEnter:=True))
         Assert.False(form.Visible)
@@ -150,7 +150,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J3_WrongPasswordOrUnknownUserIsRefused()
+    Public Sub WrongPasswordOrUnknownUserIsRefused()
         For Each attempt In {({"kim", "wrong"}), ({"nobody", "secret"})}
             Dim form = Open()
             Assert.Equal(Refusal, LogIn(form, attempt(0), attempt(1)))
@@ -161,7 +161,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J4_RememberMeFillsTheNextStart()
+    Public Sub RememberMeFillsTheNextStart()
         Dim form = Open()
         form.CheckBox1.Checked = True
         LogIn(form, "kim", "secret")
@@ -175,7 +175,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J5_ClosingBeforeLoginEndsTheProgram()
+    Public Sub ClosingBeforeLoginEndsTheProgram()
         For Each quit As Action(Of frmLogin) In {Sub(f As frmLogin) user.ClickOn(f.picClose), Sub(f As frmLogin) f.Close()}
             Dim other As New Form
             forms.Add(other)
@@ -189,7 +189,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J6_ListItemShowsItsCaptionAndCarriesItsValue()
+    Public Sub ListItemShowsItsCaptionAndCarriesItsValue()
         Dim list As New ListBox With {.DisplayMember = "Description"}
         list.Items.Add(New MyListItem("Work", 7))
         Assert.Equal("Work", list.GetItemText(list.Items(0)))
